@@ -1,5 +1,3 @@
-Imports System.Drawing.Drawing2D
-
 ''' <summary>
 ''' A named colour of a themed control.
 ''' </summary>
@@ -103,8 +101,8 @@ Public MustInherit Class GhostControl
     ''' <summary>
     ''' The outline of r, with rounded corners unless NoRounding.
     ''' </summary>
-    Protected Function Shape(ByVal r As Rectangle) As GraphicsPath
-        Dim path As New GraphicsPath
+    Protected Function Shape(ByVal r As Rectangle) As Drawing2D.GraphicsPath
+        Dim path As New Drawing2D.GraphicsPath
         If NoRounding Then
             path.AddRectangle(r)
         Else
@@ -122,8 +120,8 @@ Public MustInherit Class GhostControl
     ''' Fills r with a vertical gradient from top to bottom and outlines it in border.
     ''' </summary>
     Protected Sub Fill(ByVal g As Graphics, ByVal r As Rectangle, ByVal top As Color, ByVal bottom As Color, ByVal border As Color)
-        g.SmoothingMode = SmoothingMode.AntiAlias
-        Using path As GraphicsPath = Shape(r), brush As New LinearGradientBrush(New Rectangle(r.X, r.Y, r.Width, r.Height + 1), top, bottom, 90.0F), pen As New Pen(border)
+        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        Using path As Drawing2D.GraphicsPath = Shape(r), brush As New Drawing2D.LinearGradientBrush(New Rectangle(r.X, r.Y, r.Width, r.Height + 1), top, bottom, 90.0F), pen As New Pen(border)
             g.FillPath(brush, path)
             g.DrawPath(pen, path)
         End Using
@@ -314,7 +312,7 @@ Public Class GhostButton
             Fill(g, r, top, bottom, GetColor("Border"))
         End If
         If EnableGlass AndAlso Not Pressed Then
-            Using path As GraphicsPath = Shape(New Rectangle(1, 1, Width - 3, Height \ 2 - 1)), glass As New SolidBrush(Color.FromArgb(40, Color.White))
+            Using path As Drawing2D.GraphicsPath = Shape(New Rectangle(1, 1, Width - 3, Height \ 2 - 1)), glass As New SolidBrush(Color.FromArgb(40, Color.White))
                 g.FillPath(glass, path)
             End Using
         End If

@@ -1,9 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-Imports computer_panel
-
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 Public Class ComputerPanelTests
     Implements IDisposable
 
