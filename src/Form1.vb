@@ -56,7 +56,7 @@ Public Class Form1
 
                         If InfoType = InfoTypes.VideocardMem Then
                             For Each WhatMemoryAmount As ManagementObject In GetCurrentVideocardInfo.Get
-                                VideocardMemory = WhatMemoryAmount.GetPropertyValue("AdapterRAM").ToString
+                                VideocardMemory = Convert.ToString(WhatMemoryAmount.GetPropertyValue("AdapterRAM"))
                             Next
                             ' Bytes to MB at two decimals: 1073741824 becomes 1024 MB. The value
                             ' is the last adapter's, matching the VideocardName branch.

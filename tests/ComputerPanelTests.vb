@@ -87,6 +87,8 @@ Public Class ComputerPanelTests
             Assert.Equal("Second CPU", Main.GetInfo(Form1.InfoTypes.ProcessorName))
             Assert.Equal("Second card", Main.GetInfo(Form1.InfoTypes.VideocardName))
             Assert.Equal("1024 MB", Main.GetInfo(Form1.InfoTypes.VideocardMem))
+            File.WriteAllText(Path.Combine(repository, "Win32_VideoController.txt"), "Name=Card with no memory value" & vbLf)
+            Assert.Equal("0 MB", Main.GetInfo(Form1.InfoTypes.VideocardMem))
         Finally
             Directory.Delete(repository, True)
         End Try

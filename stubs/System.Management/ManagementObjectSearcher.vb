@@ -1,7 +1,8 @@
 ' Stand-in for Windows' WMI (System.Management), which Linux lacks: only what Form1 calls.
 ' "SELECT * FROM <class>" gives the instances of that class, read from <class>.txt in the
 ' folder that the environment variable WMI_REPOSITORY names: each instance a block of
-' Property=Value lines, blocks parted by a blank line. No such file, no instances.
+' Property=Value lines, blocks parted by a blank line. No such file, no instances. A property
+' that a block doesn't list is null, as WMI gives it.
 
 Public Class ManagementObjectSearcher
     Private ReadOnly queryString As String
@@ -40,6 +41,8 @@ Public Class ManagementObject
     Friend ReadOnly Properties As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
 
     Public Function GetPropertyValue(ByVal propertyName As String) As Object
-        Return Properties(propertyName)
+        Dim value As Object = Nothing
+        Properties.TryGetValue(propertyName, value)
+        Return value
     End Function
 End Class
