@@ -41,7 +41,7 @@ Public Class Form1
 
                 If InfoType = InfoTypes.AmountOfMemory Then
                     ' Bytes to MB at two decimals: 8589934592 becomes 8192 MB.
-                    informacion = Math.Round(((Convert.ToDouble(Val(CurrentComputerInfo.TotalPhysicalMemory))) / 1024) / 1024, 2) & " MB"
+                    informacion = Math.Round(Val(CurrentComputerInfo.TotalPhysicalMemory) / 1024 / 1024, 2) & " MB"
                 Else
 
                     If InfoType = InfoTypes.VideocardName Then
@@ -60,7 +60,7 @@ Public Class Form1
                             Next
                             ' Bytes to MB at two decimals: 1073741824 becomes 1024 MB. The value
                             ' is the last adapter's, matching the VideocardName branch.
-                            informacion = Math.Round(((Convert.ToDouble(Val(VideocardMemory))) / 1024) / 1024, 2) & " MB"
+                            informacion = Math.Round(Val(VideocardMemory) / 1024 / 1024, 2) & " MB"
                         End If
 
                     End If
@@ -98,7 +98,7 @@ Public Class Form1
         Try
             ' SelectedIndex must match the drive order filled in Form1_Load. Sizes are bytes to
             ' GB: 107374182400 becomes 100 GB. A drive that is not ready throws here.
-            Form2.GhostTextBox1.Text = "Total Space: " & Math.Round(((Convert.ToDouble(Val(My.Computer.FileSystem.Drives(GhostComboBox1.SelectedIndex).TotalSize))) / 1024 / 1024 / 1024), 2) & " GB" & vbNewLine & vbNewLine & "Free Space: " & Math.Round(((Convert.ToDouble(Val(My.Computer.FileSystem.Drives(GhostComboBox1.SelectedIndex).AvailableFreeSpace))) / 1024 / 1024 / 1024), 2) & " GB"
+            Form2.GhostTextBox1.Text = "Total Space: " & Math.Round(Val(My.Computer.FileSystem.Drives(GhostComboBox1.SelectedIndex).TotalSize) / 1024 / 1024 / 1024, 2) & " GB" & vbNewLine & vbNewLine & "Free Space: " & Math.Round(Val(My.Computer.FileSystem.Drives(GhostComboBox1.SelectedIndex).AvailableFreeSpace) / 1024 / 1024 / 1024, 2) & " GB"
             Form2.Show()
         Catch ex As Exception
             ' Every exception above ends up in this one message.
